@@ -478,7 +478,8 @@ Public Class LicenseServerAdministratorForm
                 ' The service name must equal ServiceName, or GetServiceController will not find
                 ' the installed service on the retry below.
                 .Arguments = "-install_service -service_name ZenlaliaServerLicenseAdmin -dlog """ & logPath & """"
-                .WorkingDirectory = startPath
+                ' The folder itself, not startPath: a trailing "\" names no folder outside Windows.
+                .WorkingDirectory = My.Application.Info.DirectoryPath
             End With
 
             'set wait cursor
