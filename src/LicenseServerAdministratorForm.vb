@@ -149,6 +149,8 @@ Public Class LicenseServerAdministratorForm
                     ' case-sensitive substring matches.
                     Case ln.Contains("HOST")
                         host = ln
+                        ' A host line adds no entry: the last file's license would land under it.
+                        lic = ""
                     Case ln.Contains("LICENSE")
                         lic = ""
                         previousLine = ln.Split(Convert.ToChar(" "))

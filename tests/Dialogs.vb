@@ -29,6 +29,9 @@ Friend Module Dialogs
         Using timer As New Timer With {.Interval = 100}
             AddHandler timer.Tick,
                 Sub()
+                    ' Stopped while a dialog is handled, so that a message box opened meanwhile is
+                    ' left to the handler's own Answering.
+                    timer.Stop()
                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                         If (Not f.Modal OrElse Not seen.Add(f)) Then Continue For
                         If (f.GetType().Name = "MessageBoxForm") Then
@@ -36,10 +39,9 @@ Friend Module Dialogs
                             f.DialogResult = answer
                         ElseIf (onDialog IsNot Nothing) Then
                             onDialog(f)
-                        Else
-                            f.DialogResult = DialogResult.Cancel
                         End If
                     Next
+                    timer.Start()
                 End Sub
             timer.Start()
             action()

@@ -53,7 +53,7 @@ Namespace Net
                 Exit Sub
             End Try
 
-            File.WriteAllText(Path.Combine(Application.StartupPath, key & ".lic"), license)
+            File.WriteAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, key & ".lic"), license)
             Me.DialogResult = DialogResult.OK
 
         End Sub
