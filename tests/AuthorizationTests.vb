@@ -1,8 +1,6 @@
 Imports System.Configuration
 Imports System.IO
 Imports System.Net
-Imports System.Windows.Forms
-Imports Xunit
 
 Public Class AuthorizationTests
 

@@ -1,7 +1,5 @@
 Imports System.IO
-Imports System.Windows.Forms
 Imports SOLVOFEN.solvofenSystem
-Imports Xunit
 
 Public Class DeauthorizeTests
 

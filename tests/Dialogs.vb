@@ -1,6 +1,4 @@
 Imports System.Reflection
-Imports System.Windows.Forms
-Imports Xunit
 
 ' The forms share the service stand-in's folder and the settings folder: one test at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>

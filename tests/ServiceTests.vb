@@ -1,5 +1,4 @@
 Imports System.IO
-Imports Xunit
 
 Public Class ServiceTests
 
@@ -46,14 +45,14 @@ Public Class ServiceTests
         Using form = OpenAdministrator()
             form.TabControlMain.SelectedTab = form.TabPageRlmWeb
             Assert.Equal({"The Zenlalia Server License Administrator service must be running to launch the web interface."},
-                         Answering(Windows.Forms.DialogResult.OK, AddressOf form.ButtonWebInterface.PerformClick))
+                         Answering(DialogResult.OK, AddressOf form.ButtonWebInterface.PerformClick))
 
             form.TabControlMain.SelectedTab = form.TabPageService
             form.ButtonStartService.PerformClick()
             form.TabControlMain.SelectedTab = form.TabPageRlmWeb
             form.MaskedTextBoxPort.Text = "80"
             Assert.Equal({"The port is either too small or too large.  Please change the port to launch the web interface."},
-                         Answering(Windows.Forms.DialogResult.OK, AddressOf form.ButtonWebInterface.PerformClick))
+                         Answering(DialogResult.OK, AddressOf form.ButtonWebInterface.PerformClick))
         End Using
     End Sub
 

@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 Namespace Net
 
     <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _

@@ -3,7 +3,6 @@ Imports System.Configuration
 Imports System.IO
 Imports System.Net
 Imports System.Text
-Imports System.Windows.Forms
 
 Namespace Net
 
