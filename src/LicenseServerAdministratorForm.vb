@@ -417,8 +417,10 @@ Public Class LicenseServerAdministratorForm
         End If
         '
         ' Attempt to convert the string to a number.
+        ' Text that is not a number leaves 0, which the check below refuses.
         '
-        Dim port As Integer = CType(Me.MaskedTextBoxPort.Text, Integer)
+        Dim port As Integer
+        Integer.TryParse(Me.MaskedTextBoxPort.Text, port)
         '
         ' Verify that the port is between 1024 and 65535.
         '
@@ -494,11 +496,10 @@ Public Class LicenseServerAdministratorForm
                 'wait for completion
                 Dim lastTime As DateTime = Now
                 Dim shouldContinue As Boolean = True
-                ' DateDiff in minutes counts minute boundaries crossed. The limit can therefore
-                ' trip anywhere from just after the start up to 60 seconds. On timeout the process
-                ' is left running and the rename step is skipped.
+                ' The limit trips after one minute. On timeout the process is left running and
+                ' the rename step is skipped.
                 While Not myProcess.HasExited
-                    If DateDiff(DateInterval.Minute, lastTime, Now) >= 1 Then
+                    If (Now - lastTime).TotalMinutes >= 1 Then
                         shouldContinue = False
                         MessageBox.Show("Unable to create the windows service.")
                         Exit While
@@ -525,7 +526,7 @@ Public Class LicenseServerAdministratorForm
                     'wait for completion
                     lastTime = Now
                     While Not myProcess.HasExited
-                        If DateDiff(DateInterval.Minute, lastTime, Now) >= 1 Then
+                        If (Now - lastTime).TotalMinutes >= 1 Then
                             MessageBox.Show("Unable to change the display name of the windows service.")
                             Exit While
                         End If

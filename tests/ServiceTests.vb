@@ -53,6 +53,10 @@ Public Class ServiceTests
             form.MaskedTextBoxPort.Text = "80"
             Assert.Equal({"The port is either too small or too large.  Please change the port to launch the web interface."},
                          Answering(DialogResult.OK, AddressOf form.ButtonWebInterface.PerformClick))
+
+            form.MaskedTextBoxPort.Text = ""
+            Assert.Equal({"The port is either too small or too large.  Please change the port to launch the web interface."},
+                         Answering(DialogResult.OK, AddressOf form.ButtonWebInterface.PerformClick))
         End Using
     End Sub
 
