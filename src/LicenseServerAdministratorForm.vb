@@ -295,7 +295,7 @@ Public Class LicenseServerAdministratorForm
         '
         Dim button As System.Windows.Forms.Button = sender
         Dim lastTime As DateTime = Nothing
-        Dim doodStop As Long = -1
+        Dim elapsedSeconds As Long = -1
 
         '
         ' Set the cursor.
@@ -332,18 +332,18 @@ Public Class LicenseServerAdministratorForm
                     ' Run a loop until the service is running.
                     '
                     lastTime = Now
-                    ' doodStop starts at -1, so the status is polled at least once. The loop then
-                    ' spins for up to about 60 seconds without yielding, so the form does not
+                    ' elapsedSeconds starts at -1, so the status is polled at least once. The loop
+                    ' then spins for up to about 60 seconds without yielding, so the form does not
                     ' repaint meanwhile. DateDiff in seconds counts second boundaries crossed, not
                     ' elapsed time.
-                    While doodStop < 60
+                    While elapsedSeconds < 60
 
                         _service.Refresh()
 
                         If (_service.Status = ServiceControllerStatus.Running) Then
                             Exit While
                         Else
-                            doodStop = DateDiff(DateInterval.Second, lastTime, Now)
+                            elapsedSeconds = DateDiff(DateInterval.Second, lastTime, Now)
                         End If
 
                     End While
@@ -379,14 +379,14 @@ Public Class LicenseServerAdministratorForm
                     '
                     lastTime = Now
                     ' The stop wait is limited to about 10 seconds, against 60 for start.
-                    While doodStop < 10
+                    While elapsedSeconds < 10
 
                         _service.Refresh()
 
                         If (_service.Status = ServiceControllerStatus.Stopped) Then
                             Exit While
                         Else
-                            doodStop = DateDiff(DateInterval.Second, lastTime, Now)
+                            elapsedSeconds = DateDiff(DateInterval.Second, lastTime, Now)
                         End If
 
 
