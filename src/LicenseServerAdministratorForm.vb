@@ -87,9 +87,9 @@ Public Class LicenseServerAdministratorForm
         '
         ' Get all the license files.
         '
-        Dim directoyInfo As New System.IO.DirectoryInfo(My.Application.Info.DirectoryPath)
+        Dim directoryInfo As New System.IO.DirectoryInfo(My.Application.Info.DirectoryPath)
         ' Only .lic files in the application folder itself are read and later deleted.
-        Dim fileInfos As FileInfo() = directoyInfo.GetFiles("*.lic", SearchOption.TopDirectoryOnly)
+        Dim fileInfos As FileInfo() = directoryInfo.GetFiles("*.lic", SearchOption.TopDirectoryOnly)
 
         '
         ' Check to see if there are any files.
@@ -116,7 +116,7 @@ Public Class LicenseServerAdministratorForm
         ' Initialize reading variables.
         '
         Dim sr As StreamReader = Nothing
-        Dim previousLine As String() = Nothing
+        Dim tokens As String() = Nothing
         Dim ln As String = ""
         Dim lic As String = ""
         Dim host As String = ""
@@ -153,16 +153,16 @@ Public Class LicenseServerAdministratorForm
                         lic = ""
                     Case ln.Contains("LICENSE")
                         lic = ""
-                        previousLine = ln.Split(Convert.ToChar(" "))
+                        tokens = ln.Split(Convert.ToChar(" "))
 
-                        If (previousLine IsNot Nothing) AndAlso (previousLine.Length > 0) Then
-                            For i As Integer = 0 To previousLine.Length - 1
-                                If (previousLine(i).Equals("LICENSE")) Then
+                        If (tokens IsNot Nothing) AndAlso (tokens.Length > 0) Then
+                            For i As Integer = 0 To tokens.Length - 1
+                                If (tokens(i).Equals("LICENSE")) Then
                                     ' Takes the second and third tokens after the "LICENSE" token,
                                     ' split on single spaces, and joins them with a space. For
                                     ' example, "LICENSE a b c d" gives "b c". Repeated spaces
                                     ' produce empty tokens, which shift these positions.
-                                    lic = previousLine(i + 2) & " " & previousLine(i + 3)
+                                    lic = tokens(i + 2) & " " & tokens(i + 3)
                                     Exit For
                                 End If
                             Next
