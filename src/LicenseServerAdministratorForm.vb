@@ -153,7 +153,7 @@ Public Class LicenseServerAdministratorForm
                         lic = ""
                     Case ln.Contains("LICENSE")
                         lic = ""
-                        tokens = ln.Split(Convert.ToChar(" "))
+                        tokens = ln.Split(" "c)
 
                         If (tokens IsNot Nothing) AndAlso (tokens.Length > 0) Then
                             For i As Integer = 0 To tokens.Length - 1
@@ -244,12 +244,12 @@ Public Class LicenseServerAdministratorForm
         Try
             ' The file path is placed first in the body, ahead of the entries.
             entriesList = "You can also attach the deauthorization file located: " & filePath & "%0A" & entriesList
-            Dim mailto As Object = "Mailto:helpdesk@support.example?subject= Deauthorize Concurrent Licenses&body=" & entriesList
+            Dim mailto As String = "Mailto:helpdesk@support.example?subject= Deauthorize Concurrent Licenses&body=" & entriesList
             '
             ' Create the start info and process.
             '
             Dim processStartInfo As New ProcessStartInfo
-            processStartInfo.FileName = mailto.ToString
+            processStartInfo.FileName = mailto
             ' Shell execution is required to hand a mailto URI to the default mail handler.
             processStartInfo.UseShellExecute = True
             processStartInfo.RedirectStandardOutput = False
