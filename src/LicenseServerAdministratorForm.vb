@@ -465,7 +465,7 @@ Public Class LicenseServerAdministratorForm
 
         If (_service Is Nothing) Then
 
-            'Pre-parse creation data generating ref to Service Executable
+            'build the log path for the service install
 
             Dim startPath = My.Application.Info.DirectoryPath
             ' Ensures a separator before "logs\" is appended.
